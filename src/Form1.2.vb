@@ -224,7 +224,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click, Button3.Click
         ' Clicks are ignored while bStartUpFlg is set, so no recalculation runs during start-up.
         If bStartUpFlg = True Then Exit Sub
 

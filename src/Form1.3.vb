@@ -244,6 +244,31 @@ Parts_Error:
 
     End Sub
 
+    ''' <summary>
+    ''' Returns "No error" when every numeric box that the calculations read holds a number within
+    ''' the range that its KeyUp, MouseWheel or TextChanged handler clamps it to; otherwise a short
+    ''' message naming the first box that doesn't.
+    ''' </summary>
+    Function CheckData() As String
+        Dim Boxes() As TextBox = {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, _
+            TextBox8, TextBox9, TextBox10, TextBox11, TextBox12, TextBox13, TextBox14, TextBox15, TextBox16, _
+            TextBox17, TextBox18, TextBox19, TextBox20, TextBox21, TextBox22, TextBox23, TextBox24, TextBox25, _
+            TextBox27, TextBox28, TextBox29, TextBox39}
+        ' TextBox15 starts at "0" in the designer, below its clamp of 0.01, so 0 is let through.
+        Dim Lo() As Double = {2, 0.1, 2, 1, 0.01, -1, 0, 0.01, 0.01, -40, 0, -100, 0.05, -10, 0, 1, _
+            0.05, 0.05, 0.05, 0.05, 0.05, 0.05, 0.05, 0.01, -1, 1, 1, 1, 1}
+        Dim Hi() As Double = {16, Fac, 16, Fac, 20, 1, 100, 10, 100, 20, 10, 100, 20, 10, 20, 16, _
+            999, 999, 999, 999, 999, 999, 999, 999, 1, 110, 110, 110, 110}
+        Dim i As Integer, d As Double
+        For i = 0 To Boxes.Length - 1
+            If Not Double.TryParse(Boxes(i).Text, Globalization.NumberStyles.Float, _
+                    Globalization.CultureInfo.InvariantCulture, d) OrElse d < Lo(i) OrElse d > Hi(i) Then
+                Return Boxes(i).Name & "は" & Lo(i) & "～" & Hi(i) & "の数値にしてください。"
+            End If
+        Next
+        Return "No error"
+    End Function
+
     Public Sub ClacAndDisp()
 
         ' Graphs are drawn only when CheckData returns exactly "No error".

@@ -491,6 +491,8 @@ Partial Public Class Form1
             sFunc = "TRIANGLE"          ' 三角波
         ElseIf RadioButton42.Checked Then
             sFunc = "HCOS"              ' ハーフコサイン関数
+        ElseIf RadioButton22.Checked Then
+            sFunc = "EXT"               ' 外部データ
         End If
 
         ' フォームのタイトルバーに書式を表示する

@@ -534,7 +534,7 @@ Partial Public Class Form1
         Call ClacAndDisp()
     End Sub
 
-    Private Sub RadioButton24_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton24_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton24.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
         Call ClacAndDisp()
     End Sub

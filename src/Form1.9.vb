@@ -593,7 +593,7 @@ gyaku2:
         End If
     End Sub
 
-    Private Sub TextBox27_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox27_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox27.TextChanged
         If bStartUpFlg = True Then
             Exit Sub
         End If
@@ -601,14 +601,14 @@ gyaku2:
     End Sub
 
 
-    Private Sub TextBox28_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox28_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox28.TextChanged
         If bStartUpFlg = True Then
             Exit Sub
         End If
         ClacAndDisp()
     End Sub
 
-    Private Sub TextBox29_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox29_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox29.TextChanged
         If bStartUpFlg = True Then
             Exit Sub
         End If
@@ -705,9 +705,8 @@ gyaku2:
             Exit Sub
         End If
         datalen = CInt(intData * data)
-        ' Coefficients are filled for harmonics 1 to 110; indexes 0 and 111 stay 0. A harmonic
-        ' count above 111 in TextBox39 or an overlay box indexes past the array, and this method
-        ' has no error handler.
+        ' Coefficients are filled for harmonics 1 to 110; indexes 0 and 111 stay 0. CheckData
+        ' keeps the harmonic counts in TextBox39 and the overlay boxes within 1 to 110.
         ReDim aryData(111)
         ReDim arySampleData(datalen)
         aryData(0) = 0
@@ -804,6 +803,54 @@ gyaku2:
         End If
         ClacAndDisp()
 
+    End Sub
+
+    Private Sub RadioButton42_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton42.CheckedChanged
+        If bStartUpFlg = True Then
+            Exit Sub
+        End If
+        If RadioButton42.Checked = True Then
+            ClacAndDisp()
+        End If
+    End Sub
+
+    ' 凹 and 2分散 redraw only while the delay view (RadioButton32) is shown, as 矩形 and 二項分布 do.
+    Private Sub RadioButton43_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton43.CheckedChanged, RadioButton36.CheckedChanged
+        If bStartUpFlg = True Then
+            Exit Sub
+        End If
+        If RadioButton32.Checked = True Then
+            ClacAndDisp()
+        End If
+    End Sub
+
+    ' △ (RadioButton40), the harmonic count (TextBox39), 追加 (CheckBox23-25), 微分 (26), Nom (27),
+    ' P2 (28) and ラベル (13) recalculate.
+    Private Sub Recalc_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton40.CheckedChanged, _
+            TextBox39.TextChanged, CheckBox23.CheckedChanged, CheckBox24.CheckedChanged, CheckBox25.CheckedChanged, _
+            CheckBox26.CheckedChanged, CheckBox27.CheckedChanged, CheckBox28.CheckedChanged, CheckBox13.CheckedChanged
+        If bStartUpFlg = True Then
+            Exit Sub
+        End If
+        ClacAndDisp()
+    End Sub
+
+    ' The harmonic counts step by 1 per wheel notch, within the 1 to 110 harmonics that SuperInposeFT fills.
+    Private Sub Harmonics_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox27.MouseWheel, _
+            TextBox28.MouseWheel, TextBox29.MouseWheel, TextBox39.MouseWheel
+        Dim box As TextBox = DirectCast(sender, TextBox)
+        Dim dTemp As Double = Fix(Val(box.Text) + e.Delta / 120)
+        If dTemp < 1 Then dTemp = 1
+        If dTemp > 110 Then dTemp = 110
+        box.Text = Trim(Str(dTemp))
+    End Sub
+
+    Private Sub 線黒色ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 線黒色ToolStripMenuItem.Click
+        線黒色ToolStripMenuItem.Checked = Not 線黒色ToolStripMenuItem.Checked
+        ClacAndDisp()
+    End Sub
+
+    Private Sub ヘルプHToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ヘルプHToolStripMenuItem.Click
     End Sub
 
 End Class

@@ -26,6 +26,8 @@ Partial Public Class Form1
     ''' which must change along with Fac.
     ''' </summary>
     Const Fac As Double = 1000
+    ' GroupBox4の2列目 (TextBox25) のX位置: 100に、ラベル列7と入力列66の間隔59を足す
+    Const Form1Space As Integer = 159
 
     Public Sub New()
         InitializeComponent()

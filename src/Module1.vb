@@ -700,4 +700,91 @@ Module Module1
     End Function
 #End Region
 
+#Region "FFT"
+    ' 扱えるデータ数の上限 (2^15)
+    Public Const maxdata As Integer = 32768
+    ' デバッグ用のコントロールを表示するとき True
+    Public Const isDebug As Boolean = False
+
+    ''' <summary>
+    ''' N点 (2のべき乗) の複素FFTをその場で計算する。x が実部、y が虚部。dir = -1 で順変換 (1/N倍)、
+    ''' dir = 1 で逆変換 (倍率なし) なので、順変換のあと逆変換で元に戻る。
+    ''' </summary>
+    Public Sub calcFFT(ByVal x() As Double, ByVal y() As Double, ByVal N As Integer, ByVal dir As Integer)
+        Dim i, j, k, m As Integer
+        Dim tr, ti, wr, wi As Double
+        ' ビット反転の並べ替え
+        For i = 0 To N - 2
+            If i < j Then
+                tr = x(i) : x(i) = x(j) : x(j) = tr
+                ti = y(i) : y(i) = y(j) : y(j) = ti
+            End If
+            k = N \ 2
+            Do While k <= j
+                j -= k
+                k \= 2
+            Loop
+            j += k
+        Next
+        ' バタフライ演算
+        m = 1
+        Do While m < N
+            For k = 0 To m - 1
+                wr = Math.Cos(dir * Math.PI * k / m)
+                wi = Math.Sin(dir * Math.PI * k / m)
+                For i = k To N - 1 Step 2 * m
+                    j = i + m
+                    tr = wr * x(j) - wi * y(j)
+                    ti = wr * y(j) + wi * x(j)
+                    x(j) = x(i) - tr : y(j) = y(i) - ti
+                    x(i) += tr : y(i) += ti
+                Next
+            Next
+            m *= 2
+        Loop
+        If dir = -1 Then
+            For i = 0 To N - 1
+                x(i) /= N : y(i) /= N
+            Next
+        End If
+    End Sub
+
+    ' 絶対値 a(i) = |x(i) + i*y(i)|
+    Public Sub calcAbs(ByVal x() As Double, ByVal y() As Double, ByVal a() As Double, ByVal n As Integer)
+        Dim i As Integer
+        For i = 0 To n - 1
+            a(i) = Math.Sqrt(x(i) * x(i) + y(i) * y(i))
+        Next
+    End Sub
+
+    ' x(0)～x(n-1) の最大値と最小値
+    Public Sub calcMaxMin(ByVal x() As Double, ByVal n As Integer, ByRef max As Double, ByRef min As Double)
+        Dim i As Integer
+        max = x(0) : min = x(0)
+        For i = 1 To n - 1
+            If x(i) > max Then max = x(i)
+            If x(i) < min Then min = x(i)
+        Next
+    End Sub
+
+    ' Hanning窓 0.5 - 0.5cos(2πi/n) をx,yに掛ける
+    Public Sub windHanning(ByVal x() As Double, ByVal y() As Double, ByVal n As Integer)
+        CosineWindow(x, y, n, 0.5, 0.5)
+    End Sub
+
+    ' Hamming窓 0.54 - 0.46cos(2πi/n) をx,yに掛ける
+    Public Sub windHamming(ByVal x() As Double, ByVal y() As Double, ByVal n As Integer)
+        CosineWindow(x, y, n, 0.54, 0.46)
+    End Sub
+
+    Private Sub CosineWindow(ByVal x() As Double, ByVal y() As Double, ByVal n As Integer, ByVal a As Double, ByVal b As Double)
+        Dim i As Integer, w As Double
+        For i = 0 To n - 1
+            w = a - b * Math.Cos(2 * Math.PI * i / n)
+            x(i) *= w : y(i) *= w
+        Next
+    End Sub
+
+#End Region
+
 End Module
