@@ -364,11 +364,13 @@ Partial Public Class Form1
             Next
         Else
             Dim j As Double
-            ' This draws four grid lines at quarter steps of the span. max must exceed min, since
-            ' a zero step would make this loop never end.
-            For j = (max - min) / 4 To max - min Step (max - min) / 4
-                gr.Line(0, j, N, j, Color.LightGray, 1)
-            Next
+            ' This draws four grid lines at quarter steps of the span. A flat spectrum (max = min)
+            ' has none, since a zero step would make this loop never end.
+            If max > min Then
+                For j = (max - min) / 4 To max - min Step (max - min) / 4
+                    gr.Line(0, j, N, j, Color.LightGray, 1)
+                Next
+            End If
         End If
         For i = 1 To N - 1
             If i Mod (M / 4) = 0 Then

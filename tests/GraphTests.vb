@@ -23,6 +23,8 @@ Public Class GraphTests
             Assert.Equal(0, Count(pic, Color.Magenta))
             f.DrawData(pic, New Double(63) {}, 0, 64, 64, Color.Magenta, 0, 0, "")
             Assert.True(Count(pic, Color.Magenta) > 0)
+            ' A flat spectrum (an Ext. wave that is all zero) draws too.
+            f.DrawFFT(pic, New Double(63) {}, 64, 16, Color.Magenta, "BAR", "LIN", 0, 0, "")
         End Using
     End Sub
 End Class
