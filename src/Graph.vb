@@ -51,15 +51,14 @@ End Class
 ''' <summary>
 ''' Draws into pic.Image, a Bitmap of the picture's size, so the drawing stays on repaint and
 ''' successive Graph objects on one picture add to one drawing. mx and my are the margins in
-''' pixels left and right, and top and bottom.
+''' pixels left and right, and top and bottom. The picture is invalidated once here: it repaints
+''' after the handler that draws has returned, so it shows the whole drawing.
 ''' </summary>
 Public Class Graph
     Inherits Graph3
-    Private pic As PictureBox
 
     Sub New(ByVal pic As PictureBox, ByVal x1 As Double, ByVal x2 As Double, ByVal y1 As Double, ByVal y2 As Double, ByVal mx As Single, ByVal my As Single)
         MyBase.New(Canvas(pic), mx, my, pic.Width - mx, pic.Height - 2 * my, x1, y1, x2, y2)
-        Me.pic = pic
         pic.Invalidate()
     End Sub
 
@@ -72,22 +71,18 @@ Public Class Graph
 
     Sub Clear(ByVal cl As Color)
         g.Clear(cl)
-        pic.Invalidate()
     End Sub
 
     Sub Line(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal cl As Color, ByVal w As Single)
         DrawLine(x1, y1, x2, y2, cl, w)
-        pic.Invalidate()
     End Sub
 
     Sub LineTo(ByVal x As Double, ByVal y As Double, ByVal cl As Color, ByVal w As Single)
         DrawLineTo(x, y, cl, w)
-        pic.Invalidate()
     End Sub
 
     Sub Axis(ByVal x1 As Double, ByVal x2 As Double, ByVal y1 As Double, ByVal y2 As Double, ByVal cl As Color, ByVal w As Single, ByVal style As String)
         DrawAxis(x1, x2, y1, y2, cl, w, style)
-        pic.Invalidate()
     End Sub
 
     ' s at (x, y), moved dx, dy pixels; align: T/M/B then L/C/R names the point of the text that sits there.
@@ -101,6 +96,5 @@ Public Class Graph
             If Mid(align, 2, 1) = "R" Then ax -= sz.Width
             g.DrawString(s, f, b, ax, ay)
         End Using
-        pic.Invalidate()
     End Sub
 End Class
