@@ -61,13 +61,8 @@ Public Class EventTests
         IO.File.WriteAllText(file, String.Join(vbCr, lines) & vbCr & "LastData,x")
         Using f As Form1 = Shown()
             Answering(Sub() f.RadioButton22.Checked = True, file)
-            Dim spectrum() As Double = Data(f, "FFT")
-            Dim peak As Integer = 1
-            For i As Integer = 1 To 127
-                If spectrum(i) > spectrum(peak) Then peak = i
-            Next
             ' 2048 points with 32 a cycle peak at bin 64; the generated Sin would peak at bin 32.
-            Assert.Equal(64, peak)
+            Assert.Equal(64, Peak(Data(f, "FFT"), 128))
         End Using
     End Sub
 End Class

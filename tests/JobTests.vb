@@ -2,14 +2,6 @@ Imports 波形とFFT
 
 ' One test for each job of JOBS.md that the other files leave out, through the form's controls.
 Public Class JobTests
-    Private Shared Function Peak(ByVal x() As Double, ByVal n As Integer) As Integer
-        Dim p As Integer = 1
-        For i As Integer = 1 To n - 1
-            If x(i) > x(p) Then p = i
-        Next
-        Return p
-    End Function
-
     <Fact>
     Public Sub J2_SpectrumOfASinPeaksAtTheFundamental()
         Using f As Form1 = Shown()

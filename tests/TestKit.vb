@@ -17,6 +17,15 @@ Module TestKit
         Return CType(GetType(Form1).GetField(name, Hidden).GetValue(f), Double())
     End Function
 
+    ' The index of the largest of x(1) to x(n - 1).
+    Function Peak(ByVal x() As Double, ByVal n As Integer) As Integer
+        Dim p As Integer = 1
+        For i As Integer = 1 To n - 1
+            If x(i) > x(p) Then p = i
+        Next
+        Return p
+    End Function
+
     Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
         c.GetType().GetMethod(method, Hidden).Invoke(c, New Object() {e})
     End Sub
