@@ -261,6 +261,9 @@ Parts_Error:
             999, 999, 999, 999, 999, 999, 999, 999, 1, 110, 110, 110, 110}
         Dim i As Integer, d As Double
         For i = 0 To Boxes.Length - 1
+            ' TextBox4 shows harmonics up to the top of the spectrum, 2^TextBox3 / 2 in units of fo;
+            ' TextBox3 is checked before it.
+            If Boxes(i) Is TextBox4 Then Hi(i) = Min(Fac, 2 ^ Val(TextBox3.Text) / 2)
             If Not Double.TryParse(Boxes(i).Text, Globalization.NumberStyles.Float, _
                     Globalization.CultureInfo.InvariantCulture, d) OrElse d < Lo(i) OrElse d > Hi(i) Then
                 Return Boxes(i).Name & "は" & Lo(i) & "～" & Hi(i) & "の数値にしてください。"

@@ -52,7 +52,16 @@ Public Class RoutineTests
             f.TextBox3.Text = "6"
             f.TextBox39.Text = "111"
             Assert.Contains("TextBox39", f.CheckData())
+            f.TextBox39.Text = "30"
+            ' TextBox4 may reach only the top of the spectrum, 2^TextBox3 / 2 = 32 with the defaults.
+            f.TextBox4.Text = "40"
+            Assert.Contains("TextBox4", f.CheckData())
             Assert.Equal(before, Inked(f.PictureBox2))
+            f.TextBox4.Text = "4"
+            For i As Integer = 1 To 4
+                Key(f.TextBox3, Keys.Down)
+            Next
+            Assert.Equal(2, Val(f.TextBox3.Text))
         End Using
     End Sub
 End Class
