@@ -263,9 +263,11 @@ Parts_Error:
         For i = 0 To Boxes.Length - 1
             ' TextBox4 shows harmonics up to the top of the spectrum, 2^TextBox3 / 2 in units of fo;
             ' TextBox3 is checked before it.
-            If Boxes(i) Is TextBox4 Then Hi(i) = Min(Fac, 2 ^ Val(TextBox3.Text) / 2)
+            If Boxes(i) Is TextBox4 Then Hi(i) = Math.Min(Fac, 2 ^ Val(TextBox3.Text) / 2)
+            ' TextBox1 and TextBox3 are exponents of 2: calcFFT needs whole ones.
             If Not Double.TryParse(Boxes(i).Text, Globalization.NumberStyles.Float, _
-                    Globalization.CultureInfo.InvariantCulture, d) OrElse d < Lo(i) OrElse d > Hi(i) Then
+                    Globalization.CultureInfo.InvariantCulture, d) OrElse d < Lo(i) OrElse d > Hi(i) OrElse _
+                    (Boxes(i) Is TextBox1 OrElse Boxes(i) Is TextBox3) AndAlso d <> Math.Floor(d) Then
                 Return Boxes(i).Name & "は" & Lo(i) & "～" & Hi(i) & "の数値にしてください。"
             End If
         Next

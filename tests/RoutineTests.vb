@@ -56,12 +56,21 @@ Public Class RoutineTests
             ' TextBox4 may reach only the top of the spectrum, 2^TextBox3 / 2 = 32 with the defaults.
             f.TextBox4.Text = "40"
             Assert.Contains("TextBox4", f.CheckData())
+            ' Both exponents of 2 must be whole: calcFFT never ends on 2^3.5 points a cycle.
+            f.TextBox3.Text = "3.5"
+            Assert.Contains("TextBox3", f.CheckData())
+            f.TextBox3.Text = "6"
+            f.TextBox1.Text = "4.5"
+            Assert.Contains("TextBox1", f.CheckData())
             Assert.Equal(before, Inked(f.PictureBox2))
+            f.TextBox1.Text = "5"
             f.TextBox4.Text = "4"
             For i As Integer = 1 To 4
                 Key(f.TextBox3, Keys.Down)
             Next
             Assert.Equal(2, Val(f.TextBox3.Text))
+            ' 2^16 / 2 overflows no Short bound; the calculation's own message refuses 16.
+            Assert.Contains(Answering(Sub() f.TextBox3.Text = "16"), Function(m) m.Contains("広すぎ"))
         End Using
     End Sub
 End Class
