@@ -258,9 +258,9 @@ Partial Public Class Form1
             .Filter = "CSV(*.csv)|*.csv|Data(*.dat)|*.dat"
             .FilterIndex = 1
             If (.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-                ' The comparison is case-sensitive, so only lower-case .csv or .dat is accepted.
-                If System.IO.Path.GetExtension(.FileName) = ".csv" _
-                    Or System.IO.Path.GetExtension(.FileName) = ".dat" Then
+                ' .csv or .dat is accepted in either case.
+                If LCase(System.IO.Path.GetExtension(.FileName)) = ".csv" _
+                    Or LCase(System.IO.Path.GetExtension(.FileName)) = ".dat" Then
                     File = .FileName
                 Else : MsgBox("テキストファイルを指定ください。", MsgBoxStyle.OkOnly, "注意") : Exit Sub
                 End If

@@ -31,16 +31,18 @@ Partial Public Class Form1
         Me.OpenFileDialog1.FilterIndex = 1
         If Me.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             '拡張子が".csv"か".dat"であるか確認する
-            If System.IO.Path.GetExtension( _
-                    Me.OpenFileDialog1.FileName) = ".csv" Or _
-                    System.IO.Path.GetExtension( _
-                    Me.OpenFileDialog1.FileName) = ".dat" Then
+            If LCase(System.IO.Path.GetExtension( _
+                    Me.OpenFileDialog1.FileName)) = ".csv" Or _
+                    LCase(System.IO.Path.GetExtension( _
+                    Me.OpenFileDialog1.FileName)) = ".dat" Then
                 sDataFile = Me.OpenFileDialog1.FileName
             Else
                 'テキストファイル以外の時は、メッセージを表示する
                 MsgBox("テキストファイルを指定ください。", MsgBoxStyle.OkOnly, "注意")
                 GoTo Parts_End
             End If
+        Else
+            GoTo Parts_End
         End If
         sDataFile = Me.OpenFileDialog1.FileName
 
@@ -180,10 +182,13 @@ Partial Public Class Form1
             End If
 
         Else
+            ' The same range as above, from the boxes as they stand, one value a line.
+            iStart = CInt(2 ^ Val(TextBox3.Text) * (2 ^ Val(TextBox1.Text) - Val(TextBox2.Text)) / 2)
+            iEnd = CInt(2 ^ Val(TextBox3.Text) * Val(TextBox2.Text))
             For iFileDataLength = iStart To iStart + iEnd - 1
                 A = Strings.Left(sDataLine, InStr(sDataLine, vbCr) - 1)
                 XX(iFileDataLength) = Val(A)
-                sDataLine = Strings.Left(sDataLine, InStr(sDataLine, vbCr) + 1)
+                sDataLine = Mid(sDataLine, InStr(sDataLine, vbCr) + 1)
             Next iFileDataLength
         End If
 

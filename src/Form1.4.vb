@@ -192,7 +192,7 @@ Partial Public Class Form1
             gr.Line(i * M, -(max - min) / 80, i * M, +(max - min) / 80, Color.Red, 1)
         Next
         gr.PutAPoint(0, x(0 + S), cl, 1)
-        For i = 1 To N - 2
+        For i = 1 To N - 1
             gr.LineTo(i, x(i + S), cl, 1)
         Next
         ' The colour is already black here when the menu item is checked, so the 30 offset applies
@@ -292,7 +292,7 @@ Partial Public Class Form1
         value = value + e.Delta / 120 / 100
 
         ' Rounds to two decimals, e.g. 1.234 -> 123.4 -> 123 -> 1.23.
-        value = value * 100 \ 1 / 100
+        value = (value * 100 \ 1) / 100
         TextBox8.Text = Trim(Format(value, "0.00"))
         If Val(TextBox8.Text) < 0.01 Then
             TextBox8.Text = "0.01"

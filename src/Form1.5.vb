@@ -687,7 +687,7 @@ Partial Public Class Form1
                 sFunc = ""
             End If
             Call DrawFFT(pic2, DataFFT, FftCutFrq, FftDataGen, _
-                        Color.Blue, "LINE", sScale, tempMaxA, tempMinA, "FFT")
+                        Color.Blue, "LINE", sScale, tempMaxA, tempMinA, sFunc)
         End If
 
         For i = 0 To FftCutFrq - 1

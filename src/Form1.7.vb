@@ -182,9 +182,8 @@ Partial Public Class Form1
                     ' With d = FWave-N/2, result sample cnt takes input sample cnt-d. E.g.
                     ' FWave=515 and N=1024 give d=3, so ResWave(10) adds x(7)*DistF(515).
                     idx = cnt - FWave + N / 2	' make index
-                    ' Input from before the start counts as zero. The test idx > 0 also leaves
-                    ' x(0) out.
-                    If idx > 0 And idx < N Then
+                    ' Input from before the start counts as zero.
+                    If idx >= 0 And idx < N Then
                         ResWave(cnt) = ResWave(cnt) + x(idx) * DistF(FWave)
                     End If
                 Next
@@ -505,9 +504,8 @@ Partial Public Class Form1
 
     Private Sub TextBox16_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox16.TextChanged
         If bStartUpFlg = False Then    '* part of dialog*
-            ' Values of 1 or less do not recalculate, so reaching the floor of 1 leaves the old
-            ' plot in place.
-            If Val(TextBox16.Text) > 1 Then ClacAndDisp()   '* part of dialog*
+            ' Values below the floor of 1 do not recalculate.
+            If Val(TextBox16.Text) >= 1 Then ClacAndDisp()   '* part of dialog*
         End If  '* part of dialog*
     End Sub
 

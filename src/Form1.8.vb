@@ -290,10 +290,9 @@ Partial Public Class Form1
                 .Filter = "CSV(*.csv)|*.csv|INI(*.ini)|*.ini|Data(*.dat)|*.dat"
                 .FilterIndex = 1
                 If ((.ShowDialog) = System.Windows.Forms.DialogResult.OK) Then
-                    ' Only .csv, .dat and .ini are accepted, and the comparison is case-sensitive,
-                    ' so "data.CSV" is refused. The Exit Sub comes before the wait cursor is set,
-                    ' so nothing needs resetting.
-                    If (IO.Path.GetExtension(.FileName) = ".csv") Or (IO.Path.GetExtension(.FileName) = ".dat") Or (IO.Path.GetExtension(.FileName) = ".ini") Then
+                    ' Only .csv, .dat and .ini are accepted, in either case. The Exit Sub comes
+                    ' before the wait cursor is set, so nothing needs resetting.
+                    If (LCase(IO.Path.GetExtension(.FileName)) = ".csv") Or (LCase(IO.Path.GetExtension(.FileName)) = ".dat") Or (LCase(IO.Path.GetExtension(.FileName)) = ".ini") Then
                         sname = .FileName
                     Else
                         MsgBox("テキストファイルを指定ください。", MsgBoxStyle.OkOnly, "注意")

@@ -22,7 +22,7 @@ Partial Public Class Form1
                 .FilterIndex = 1
 
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                    Select Case System.IO.Path.GetExtension(.FileName)
+                    Select Case LCase(System.IO.Path.GetExtension(.FileName))
                         ' This extension check applies only to the dialog. A path passed in as
                         ' Index is read without it.
                         Case ".csv", ".dat", ".ini"
@@ -31,6 +31,8 @@ Partial Public Class Form1
                             MsgBox("テキストファイルを指定ください。", MsgBoxStyle.OkOnly, "注意")
                             GoTo gyaku
                     End Select
+                Else
+                    GoTo gyaku
                 End If
                 filename = .FileName
             End With

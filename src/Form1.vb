@@ -113,7 +113,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 1200
         ' Delta / 1200 gives 0.1 per notch, and the result is rounded to one decimal. For example,
         ' 2.34 + 0.1 gives 2.4.
-        dTemp = CLng(dTemp * 10) \ 1 / 10
+        dTemp = (CLng(dTemp * 10) \ 1) / 10
         If dTemp < 0.01 Then dTemp = 0.01
         If dTemp > Fac Then dTemp = Fac
         Me.TextBox2.Text = Trim(Str(dTemp))
@@ -261,7 +261,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 1200
         ' This gives 0.1 per notch, rounded to one decimal. A result at or below zero is raised to
         ' 0.01 by the clamp below.
-        dTemp = CLng(dTemp * 10) \ 1 / 10
+        dTemp = (CLng(dTemp * 10) \ 1) / 10
         Me.TextBox5.Text = Trim(Str(dTemp))
         If Val(TextBox5.Text) < 0.01 Then TextBox5.Text = "0.01"
         If Val(TextBox5.Text) > 20 Then TextBox5.Text = "20"
@@ -289,7 +289,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 2400
         ' Delta / 2400 gives 0.05 per notch, rounded to the nearest 0.05. For example, 0.33 + 0.05
         ' = 0.38 becomes 0.4.
-        dTemp = CLng(dTemp * 20) \ 1 / 20
+        dTemp = (CLng(dTemp * 20) \ 1) / 20
         Me.TextBox6.Text = Trim(Str(dTemp))
         If Val(TextBox6.Text) > 1 Then TextBox6.Text = "1"
         If Val(TextBox6.Text) < -1 Then TextBox6.Text = "-1"
@@ -373,9 +373,9 @@ Partial Public Class Form1
             End If
         End If
         For i = 1 To N - 1
-            If i Mod (M / 4) = 0 Then
+            If i Mod M = 0 Then
                 gr.Line(i, -(max - min) / 40, i, 0, Color.Red, 1)
-            ElseIf i Mod M = 0 Then
+            ElseIf i Mod (M / 4) = 0 Then
                 gr.Line(i, -(max - min) / 80, i, 0, Color.Red, 1)
             End If
         Next

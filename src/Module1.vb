@@ -66,7 +66,7 @@ Module Module1
                 End If
             Next j
             ' A tap sum of zero gives Infinity or NaN here, not an exception.
-            Data(i) = y / RCfactor / h_total
+            Data(i) = y / h_total
         Next
     End Sub
 
@@ -115,7 +115,7 @@ Module Module1
         dTimer = DateAndTime.Timer
         etime = dTimer + DelayTime
 
-        If dTimer > 86400 Then
+        If etime > 86400 Then
             etime = etime - 86400
             Do While DateAndTime.Timer > dTimer
                 System.Windows.Forms.Application.DoEvents()
@@ -196,7 +196,7 @@ Module Module1
     End Function
 
 
-    Function iBinry32StrToInt32(ByVal Binary_String As String) As Short
+    Function iBinry32StrToInt32(ByVal Binary_String As String) As Integer
         Dim iData As Integer
         Dim i As Integer
         iData = 0
@@ -390,7 +390,7 @@ Module Module1
         Dim DI As Integer
 
         DI = iData
-        If DI < 0 And DI > 255 Then
+        If DI < 0 Then
             sInt16ToBinary16Strings = "Error"
             Exit Function
         End If

@@ -133,6 +133,10 @@ Public Class JobTests
             Answering(Sub() f.開くOToolStripMenuItem.PerformClick(), org)
             Assert.True(f.RadioButton2.Checked)
             Assert.Equal({"5", "3", "6"}, {f.TextBox1.Text, f.TextBox2.Text, f.TextBox3.Text})
+            ' Cancel reads no file, not even the one chosen before.
+            f.TextBox2.Text = "2"
+            Answering(Sub() f.開くOToolStripMenuItem.PerformClick(), org, "Cancel")
+            Assert.Equal("2", f.TextBox2.Text)
             Assert.Equal({"ファイルのタイプが異なります。"}, Answering(Sub() f.開くOToolStripMenuItem.PerformClick(), fft))
         End Using
     End Sub
@@ -153,6 +157,9 @@ Public Class JobTests
             Assert.Equal({"3", "2.5"}, {f.TextBox16.Text, f.TextBox9.Text})
             Assert.Equal("メモ", f.TextBox26.Text)
             Assert.Equal(280, f.TextBox26.Top)
+            f.TextBox9.Text = "1.5"
+            Answering(Sub() f.ToolStripMenuItem7.PerformClick(), file, "Cancel")
+            Assert.Equal("1.5", f.TextBox9.Text)
         End Using
     End Sub
 
@@ -184,6 +191,8 @@ Public Class JobTests
     Public Sub J16_KeysAndWheelStepAndClamp()
         Using f As Form1 = Shown()
             Wheel(f.TextBox9, 1) : Assert.Equal("1.55", f.TextBox9.Text)
+            Wheel(f.TextBox2, 1) : Wheel(f.TextBox5, 1) : Wheel(f.TextBox6, 1) : Wheel(f.TextBox8, 1)
+            Assert.Equal({"3.1", "1.1", ".05", "0.51"}, {f.TextBox2.Text, f.TextBox5.Text, f.TextBox6.Text, f.TextBox8.Text})
             Key(f.TextBox9, Keys.PageDown) : Key(f.TextBox9, Keys.PageDown) : Assert.Equal("0.01", f.TextBox9.Text)
             f.TextBox7.Text = "95"
             Key(f.TextBox7, Keys.PageUp) : Assert.Equal("100", f.TextBox7.Text)

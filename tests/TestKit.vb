@@ -56,7 +56,8 @@ Module TestKit
     End Function
 
     ' Runs act while a timer answers each dialog that it opens: a file dialog gets fileName and its
-    ' Save or Open button, a message box is recorded and closed with the button named answer.
+    ' Save or Open button (Cancel when answer is "Cancel"), a message box is recorded and closed
+    ' with the button named answer.
     ' Returns the texts of the message boxes.
     Function Answering(ByVal act As Action, Optional ByVal fileName As String = "", Optional ByVal answer As String = "OK") As List(Of String)
         Dim said As New List(Of String)
@@ -72,6 +73,7 @@ Module TestKit
                                        For Each c As Control In d.Controls
                                            If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
                                        Next
+                                       If answer = "Cancel" Then Press(d, answer) : Continue For
                                        Press(d, "Save")
                                        Press(d, "Open")
                                    End If
