@@ -34,7 +34,7 @@ Partial Public Class Form1
         ' The key and wheel handlers only change the text; recalculation happens here through
         ' TextChanged.
         If bStartUpFlg Then Exit Sub
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -70,7 +70,7 @@ Partial Public Class Form1
 
     Private Sub TextBox10_TextChanged(sender As Object, e As EventArgs) Handles TextBox10.TextChanged
         If bStartUpFlg Then Exit Sub
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class Form1
             CheckBox8.Checked = False
         End If
         bStartUpFlg = False
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -95,27 +95,27 @@ Partial Public Class Form1
         ' only to the set one means one recalculation per switch.
         If RadioButton15.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
     Private Sub RadioButton17_CheckedChanged(sender As Object, e As EventArgs)
         If bStartUpFlg Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
     Private Sub RadioButton16_CheckedChanged(sender As Object, e As EventArgs)
         If bStartUpFlg Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
     Private Sub RadioButton18_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton18.CheckedChanged
         If bStartUpFlg Then Exit Sub
         If RadioButton18.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -123,7 +123,7 @@ Partial Public Class Form1
         If bStartUpFlg Then Exit Sub
         If RadioButton19.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -131,7 +131,7 @@ Partial Public Class Form1
         If bStartUpFlg Then Exit Sub
         If RadioButton20.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -139,14 +139,14 @@ Partial Public Class Form1
         If bStartUpFlg Then Exit Sub
         If RadioButton21.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
     Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox6.CheckedChanged
         If bStartUpFlg Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -172,7 +172,7 @@ Partial Public Class Form1
         Call FormSizePosAdjust(150)
 
         bStartUpFlg = False
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -186,7 +186,7 @@ Partial Public Class Form1
             CheckBox5.Checked = False
         End If
         bStartUpFlg = False
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -195,7 +195,7 @@ Partial Public Class Form1
         If bStartUpFlg Then Exit Sub
         If RadioButton16.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class Form1
         If bStartUpFlg Then Exit Sub
         If RadioButton17.Checked = False Then Exit Sub
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -214,7 +214,7 @@ Partial Public Class Form1
         Call ResultDataOpen("ORG")
         ' flagAfterLoad is true only while this recalculation runs.
         flagAfterLoad = True
-        Call ClacAndDisp()
+        Call CalcAndDisp()
         flagAfterLoad = False
 
     End Sub
@@ -253,7 +253,7 @@ Partial Public Class Form1
 
     Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox9.CheckedChanged
         If bStartUpFlg Then Exit Sub
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox10.CheckedChanged
@@ -264,7 +264,7 @@ Partial Public Class Form1
         Else
             TextBox7.Enabled = True
         End If
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     ' ソフトウエアの内容を表示
@@ -325,7 +325,7 @@ Partial Public Class Form1
             TextBox7.Text = "100"
         End If
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -337,7 +337,7 @@ Partial Public Class Form1
                                  ByRef pic3 As PictureBox, _
                                  ByRef pic4 As PictureBox)
 
-        Dim iMaaxData As Integer = 1024
+        Dim iMaxData As Integer = 1024
         Dim iOverSample As Integer = 256
         Dim FftDataGen As Double = 4
         Dim NoDrtFrq As Double = 2
@@ -415,7 +415,7 @@ Partial Public Class Form1
         End If
 
 
-        iMaaxData = iOverSample * CInt(FftDataGen)
+        iMaxData = iOverSample * CInt(FftDataGen)
 
 
         ' OrgFrq is how many periods the partial view shows around the centre. With 16 periods and
@@ -432,12 +432,12 @@ Partial Public Class Form1
 1560:
         '''''''''''''''変更点'''''''''''''''''
 
-        ReDim DataOrig(iMaaxData),
-            DataReal(iMaaxData),
-            DataOrigWin(iMaaxData),
-            DataFFT(iMaaxData / 2)
+        ReDim DataOrig(iMaxData),
+            DataReal(iMaxData),
+            DataOrigWin(iMaxData),
+            DataFFT(iMaxData / 2)
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             DataOrig(i) = 0
             DataOrigWin(i) = 0
         Next
@@ -496,7 +496,7 @@ Partial Public Class Form1
         End If
 
         ' フォームのタイトルバーに書式を表示する
-        Me.Text = sFunc & Str(iMaaxData) & "points " & _
+        Me.Text = sFunc & Str(iMaxData) & "points " & _
                 Str(iOverSample) & "points/Cycle" & _
                 "  (C)Northwind Signal Works"
 
@@ -505,7 +505,7 @@ Partial Public Class Form1
         ' それ以外は各々で計算
         If sFunc = "EXT" Then
             If flagAfterLoad Then
-                For i = 0 To iMaaxData - 1
+                For i = 0 To iMaxData - 1
                     DataOrig(i) = XX(i)
                 Next
             End If
@@ -519,7 +519,7 @@ Partial Public Class Form1
         End If
         '''''''''''''（ここまで）'''''''''''''''''
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             ' DataReal keeps the generated wave before any filtering, noise or scaling. The
             ' correlation and delay views compare it with the processed one.
             DataReal(i) = DataOrig(i)
@@ -528,57 +528,57 @@ Partial Public Class Form1
         ' The input RC filter runs only when its time constant spans more than one sample, e.g.
         ' 0.01 periods × 256 points = 2.56. It writes into XX, which is then copied back.
         If CheckBox14.Checked And Val(TextBox21.Text) * iOverSample > 1 Then
-            Call CalcRCfilter(Val(TextBox21.Text), iOverSample, iMaaxData, DataOrig, XX)
-            For i = 0 To iMaaxData - 1
+            Call CalcRCfilter(Val(TextBox21.Text), iOverSample, iMaxData, DataOrig, XX)
+            For i = 0 To iMaxData - 1
                 DataOrig(i) = XX(i)
             Next
         End If
 
         ' 微分off/回数/
         If CheckBox17.Checked Then ' 微分off/回数/
-            Call CalcDifferential(DataOrig, iMaaxData, iOverSample * Val(TextBox17.Text))
+            Call CalcDifferential(DataOrig, iMaxData, iOverSample * Val(TextBox17.Text))
         End If
 
         If CheckBox19.Checked Then ' 積分off/回数/
-            Call CalcIntegral(DataOrig, iMaaxData, iOverSample * Val(TextBox19.Text))
+            Call CalcIntegral(DataOrig, iMaxData, iOverSample * Val(TextBox19.Text))
         End If
 
         If CheckBox5.Checked = True Then
-            Call AddNoise("WHITE", Val(TextBox10.Text), DataOrig, iMaaxData)
+            Call AddNoise("WHITE", Val(TextBox10.Text), DataOrig, iMaxData)
         End If
 
         If CheckBox8.Checked = True Then
-            Call AddNoise("PINK", Val(TextBox10.Text), DataOrig, iMaaxData)
+            Call AddNoise("PINK", Val(TextBox10.Text), DataOrig, iMaxData)
         End If
 
         If CheckBox16.Checked = True Then
-            Call AddNoise("LIMIT", Val(TextBox14.Text), DataOrig, iMaaxData)
+            Call AddNoise("LIMIT", Val(TextBox14.Text), DataOrig, iMaxData)
         End If
 
         ' 微分
         If CheckBox18.Checked Then ' 微分off/回数/
-            Call CalcDifferential(DataOrig, iMaaxData, iOverSample * Val(TextBox18.Text))
+            Call CalcDifferential(DataOrig, iMaxData, iOverSample * Val(TextBox18.Text))
         End If
 
         ' 積分
         If CheckBox20.Checked Then ' 積分off/回数/
-            Call CalcIntegral(DataOrig, iMaaxData, iOverSample * Val(TextBox20.Text))
+            Call CalcIntegral(DataOrig, iMaxData, iOverSample * Val(TextBox20.Text))
         End If
 
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             ' Scaling by Fac comes before the max/min search so the plots and the log reference
             ' use the scaled values.
             DataOrig(i) = DataOrig(i) * Fac
         Next
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             XX(i) = DataOrig(i)
         Next
 
         ' LibraryがFortranなので、XmaxとXminはメインプログラム
         ' 側で計算しないといけない。
-        Call calcMaxMin(DataOrig, iMaaxData, tempMaxM, tempMinM)
+        Call calcMaxMin(DataOrig, iMaxData, tempMaxM, tempMinM)
 
         ' 最後のグラフの表示のため保存しておく
         OrgMaxV = tempMaxM
@@ -588,9 +588,9 @@ Partial Public Class Form1
 
         ' ウィンドウ関数（Add-Convolution)を掛ける
         If RadioButton9.Checked Then
-            Call windHanning(DataOrig, DataOrigWin, iMaaxData)
+            Call windHanning(DataOrig, DataOrigWin, iMaxData)
         ElseIf RadioButton10.Checked Then
-            Call windHamming(DataOrig, DataOrigWin, iMaaxData)
+            Call windHamming(DataOrig, DataOrigWin, iMaxData)
         End If
         If CheckBox13.Checked Then
             sFunc = "Orig Wave"
@@ -598,7 +598,7 @@ Partial Public Class Form1
             sFunc = ""
         End If
         If CheckBox3.Checked Then
-            Call DrawData(pic1, DataOrig, 0, iMaaxData, iOverSample, System.Drawing.Color.Blue, tempMaxM, tempMinM, sFunc)
+            Call DrawData(pic1, DataOrig, 0, iMaxData, iOverSample, System.Drawing.Color.Blue, tempMaxM, tempMinM, sFunc)
         Else
             If CheckBox13.Checked Then
                 sFunc = "Orig Wave(Part)"
@@ -618,13 +618,13 @@ Partial Public Class Form1
 
         '''''''''''''''変更点'''''''''''''''''
 
-        Dim k1(iMaaxData) As Double
+        Dim k1(iMaxData) As Double
 
         ' DataOrig is overwritten in place by calcFFT below, so k1 keeps the processed time-domain
         ' wave for the grey comparison trace drawn at the end.
-        System.Array.Copy(DataOrig, k1, iMaaxData)
+        System.Array.Copy(DataOrig, k1, iMaxData)
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             ' XFIR keeps the processed wave for the RC/CR filters further down, which work in the
             ' time domain independently of the FFT filter.
             XFIR(i) = DataOrig(i)
@@ -634,7 +634,7 @@ Partial Public Class Form1
         ' path runs.
         If RadioButton33.Checked Then     ' 相関-表示に選択されている場合
             Call Correlations(pic2, pic3, pic4, DataReal, DataOrig, _
-                              iMaaxData, iOverSample, _
+                              iMaxData, iOverSample, _
                               FftDataGen, _
                               FftCutFrq, _
                               OrgFrq, _
@@ -643,7 +643,7 @@ Partial Public Class Form1
             Exit Sub
         ElseIf RadioButton32.Checked Then
             Call DelayAtt(pic2, pic3, pic4, DataReal, DataOrig, _
-                              iMaaxData, iOverSample, _
+                              iMaxData, iOverSample, _
                               FftDataGen, _
                               FftCutFrq, _
                               OrgFrq, _
@@ -653,23 +653,23 @@ Partial Public Class Form1
         End If
 
         ' FFTを計算する(FFT実行時入力は実数部)
-        Call calcFFT(DataOrig, DataOrigWin, iMaaxData, -1)
+        Call calcFFT(DataOrig, DataOrigWin, iMaxData, -1)
 
         ' FFTの絶対値を計算
-        Call calcAbs(DataOrig, DataOrigWin, DataFFT, iMaaxData / 2)
+        Call calcAbs(DataOrig, DataOrigWin, DataFFT, iMaxData / 2)
 
         ' FFTデータの表示
         If CheckBox4.Checked Then ' is LOG10 data display
             ' The log reference is the time-domain peak magnitude divided by 10 to the power of
             ' TextBox16. Raising TextBox16 by 1 lowers the reference by a factor of ten.
             dLogRef = Math.Max(Math.Abs(tempMaxM), Math.Abs(tempMinM))
-            Call calcLog10(DataFFT, iMaaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
+            Call calcLog10(DataFFT, iMaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
             sScale = "LOG"
         Else
             sScale = "LIN"
         End If
 
-        Call calcMaxMin(DataFFT, iMaaxData / 2, tempMaxA, tempMinA)
+        Call calcMaxMin(DataFFT, iMaxData / 2, tempMaxA, tempMinA)
 
         If CheckBox13.Checked Then
             sFunc = "FFT"
@@ -724,28 +724,28 @@ Partial Public Class Form1
         End If
 
         ' フィルタ演算
-        ReDim DataConv(iMaaxData), DataConvFIR(iMaaxData), DataFFTFil(iMaaxData / 2)
+        ReDim DataConv(iMaxData), DataConvFIR(iMaxData), DataFFTFil(iMaxData / 2)
 
         Call CalcFilter(sFunc, DataOrig, DataOrigWin, DataConv, DataConvFIR, _
                         dTemp, dTemp2, _
-                        iMaaxData, FftDataGen, Val(TextBox7.Text))
+                        iMaxData, FftDataGen, Val(TextBox7.Text))
 
         ' データ生成
         ' 実施データ波形からフーリエ変換を行う
         ' 複素数のFFTは実部をData()に、虚部をDataWin()に設定
-        Call calcAbs(DataConv, DataConvFIR, DataFFTFil, iMaaxData / 2)
+        Call calcAbs(DataConv, DataConvFIR, DataFFTFil, iMaxData / 2)
 
         ' FFTデータの表示
         If CheckBox4.Checked Then ' is LOG10 data display
             ' dLogRef still holds the reference taken from the original wave, so both spectra use
             ' the same reference level.
-            Call calcLog10(DataFFTFil, iMaaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
+            Call calcLog10(DataFFTFil, iMaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
         End If
 
         ' Without CheckBox6 the filtered spectrum keeps the original spectrum's range, so both
         ' plots share one scale and the attenuation can be compared directly.
         If CheckBox6.Checked Then
-            Call calcMaxMin(DataFFTFil, iMaaxData / 2, tempMaxA, tempMinA)
+            Call calcMaxMin(DataFFTFil, iMaxData / 2, tempMaxA, tempMinA)
         End If
         If CheckBox13.Checked Then
             sFunc = "FFT filtered"
@@ -774,11 +774,11 @@ Partial Public Class Form1
         Next
 
         ' 逆フーリエ変換(第4引数は1でFFTの逆)
-        Call calcFFT(DataConv, DataConvFIR, iMaaxData, 1)
+        Call calcFFT(DataConv, DataConvFIR, iMaxData, 1)
         ' In the same way, the rebuilt wave is drawn on the original wave's range unless CheckBox6
         ' asks for its own.
         If CheckBox6.Checked Then
-            Call calcMaxMin(DataConv, iMaaxData, tempMaxM, tempMinM)
+            Call calcMaxMin(DataConv, iMaxData, tempMaxM, tempMinM)
         Else
             tempMaxM = OrgMaxV
             tempMinM = OrgMinV
@@ -789,7 +789,7 @@ Partial Public Class Form1
             Else
                 sFunc = ""
             End If
-            Call DrawData(pic3, DataConv, 0, iMaaxData, iOverSample, Color.Blue, tempMaxM, tempMinM, sFunc)
+            Call DrawData(pic3, DataConv, 0, iMaxData, iOverSample, Color.Blue, tempMaxM, tempMinM, sFunc)
         Else
             If CheckBox13.Checked Then
                 sFunc = "Rev.FFT(Part)"
@@ -802,34 +802,34 @@ Partial Public Class Form1
                               iOverSample, Color.Blue, tempMaxM, tempMinM, sFunc)
         End If
 
-        For i = 0 To iMaaxData - 1
+        For i = 0 To iMaxData - 1
             Xxx(i) = DataConv(i)
         Next
-        ReDim DataConvR(iMaaxData)
+        ReDim DataConvR(iMaxData)
 
         If CheckBox9.Checked Or CheckBox10.Checked Then
             If CheckBox9.Checked AndAlso dTemp2 > 0 Then
                 ' The RC output is copied back into XFIR, so when both boxes are checked the CR
                 ' filter runs on the RC result in series.
-                Call CalcRCfilter(dTemp2, iOverSample, iMaaxData, XFIR, DataConvR)
-                For i = 0 To iMaaxData - 1
+                Call CalcRCfilter(dTemp2, iOverSample, iMaxData, XFIR, DataConvR)
+                For i = 0 To iMaxData - 1
                     XFIR(i) = DataConvR(i)
                 Next
             End If
             If CheckBox10.Checked AndAlso dTemp > 0 Then
-                Call CalcCRfilter(dTemp, iOverSample, iMaaxData, XFIR, DataConvR)
+                Call CalcCRfilter(dTemp, iOverSample, iMaxData, XFIR, DataConvR)
             End If
 
-            Call calcMaxMin(DataConvR, iMaaxData, dTemp3, dTemp4)
+            Call calcMaxMin(DataConvR, iMaxData, dTemp3, dTemp4)
             ' The RC/CR result is rescaled to the peak of the rebuilt wave. For example, a filter
             ' peak of 0.5 against a reference of 2 gives a factor of 4.
             dTemp3 = Math.Max(dTemp3, Math.Abs(dTemp4))
             dTemp4 = Math.Max(tempMaxM, Math.Abs(tempMinM))
-            For i = 0 To iMaaxData - 1
+            For i = 0 To iMaxData - 1
                 DataConvR(i) = DataConvR(i) * dTemp4 / dTemp3
             Next
 
-            For i = 0 To iMaaxData - 1
+            For i = 0 To iMaxData - 1
                 ' The comparison wave gets the same factor so it stays in proportion to the
                 ' rescaled filter output.
                 k1(i) = k1(i) * dTemp4 / dTemp3
@@ -842,7 +842,7 @@ Partial Public Class Form1
             If CheckBox22.Checked = False And RadioButton16.Checked Then
                 Call DrawDataCLEAR(pic3, Color.White)
                 cLine = Color.Blue
-                Call calcMaxMin(DataConvR, iMaaxData, tempMaxM, tempMinM)
+                Call calcMaxMin(DataConvR, iMaxData, tempMaxM, tempMinM)
             End If
             If CheckBox3.Checked Then
                 If CheckBox13.Checked Then
@@ -850,7 +850,7 @@ Partial Public Class Form1
                 Else
                     sFunc = ""
                 End If
-                Call DrawData(pic3, DataConvR, 0, iMaaxData, iOverSample, cLine, tempMaxM, tempMinM, sFunc)
+                Call DrawData(pic3, DataConvR, 0, iMaxData, iOverSample, cLine, tempMaxM, tempMinM, sFunc)
             Else
                 If CheckBox13.Checked Then
                     sFunc = "CR filter(Part)"
@@ -865,23 +865,23 @@ Partial Public Class Form1
             End If
 
             ' FFTの計算を行う
-            For i = 0 To iMaaxData - 1
+            For i = 0 To iMaxData - 1
                 DataOrigWin(i) = 0
                 DataOrig(i) = DataConvR(i)
             Next
 
-            Call calcFFT(DataOrig, DataOrigWin, iMaaxData, -1)
-            Call calcAbs(DataOrig, DataOrigWin, DataFFT, iMaaxData / 2)
+            Call calcFFT(DataOrig, DataOrigWin, iMaxData, -1)
+            Call calcAbs(DataOrig, DataOrigWin, DataFFT, iMaxData / 2)
 
             If CheckBox4.Checked Then
                 dLogRef = Math.Max(Math.Abs(tempMaxM), Math.Abs(tempMinM))
-                Call calcLog10(DataFFT, iMaaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
+                Call calcLog10(DataFFT, iMaxData / 2, dLogRef / (10 ^ Val(TextBox16.Text)))
                 sScale = "LOG"
             Else
                 sScale = "LIN"
             End If
 
-            Call calcMaxMin(DataFFT, iMaaxData / 2, tempMaxA, tempMinA)
+            Call calcMaxMin(DataFFT, iMaxData / 2, tempMaxA, tempMinA)
             If CheckBox13.Checked Then
                 sFunc = "FFT filtered"
             Else
@@ -910,7 +910,7 @@ skip1:
         If CheckBox21.Checked Then
             ' Drawn last, so the grey comparison trace lies on top of the other traces in pic3.
             If CheckBox3.Checked Then
-                Call DrawData(pic3, k1, 0, iMaaxData, iOverSample, Color.Silver, tempMaxM, tempMinM, "")
+                Call DrawData(pic3, k1, 0, iMaxData, iOverSample, Color.Silver, tempMaxM, tempMinM, "")
             Else
                 If CheckBox13.Checked Then
                     sFunc = "Orig Wave(Part)"

@@ -472,7 +472,7 @@ Partial Public Class Form1
 
     Private Sub TextBox11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox11.TextChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -515,33 +515,33 @@ Partial Public Class Form1
             TextBox12.Text = " -100"
         End If
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
     Private Sub CheckBox12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox12.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub RadioButton25_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton25.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub RadioButton23_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton23.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub RadioButton24_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton24.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub RadioButton27_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton27.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
 
@@ -587,7 +587,7 @@ Partial Public Class Form1
         If (bStartUpFlg = True) Then Exit Sub   '#プログラム起動中なら、演算反映を待つ。 
         ' Values outside the window stay in the box but trigger no recalculation.
         If (RadioButton32.Checked = True And Val(TextBox13.Text) > 0.01 And Val(TextBox13.Text) < 100) Then
-            Call ClacAndDisp()
+            Call CalcAndDisp()
         End If
     End Sub
 
@@ -596,13 +596,13 @@ Partial Public Class Form1
         If (bStartUpFlg = True) Then Exit Sub       '#プログラム起動中なら、演算反映を待つ
         If (RadioButton32.Checked <> True) Then Exit Sub    '#まだ、波形表示が始まってないなら
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 
     Private Sub RadioButton29_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton29.CheckedChanged
         If (bStartUpFlg = True) Then Exit Sub       '#プログラム起動中なら、演算反映を待つ。
         If (RadioButton32.Checked <> True) Then Exit Sub    '#まだ、波形表示が始まってないなら
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
     End Sub
 End Class

@@ -290,14 +290,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBox14_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox14.MouseWheel
-        Dim Celc0 As Double = Val(TextBox14.Text)
+        Dim dTemp As Double = Val(TextBox14.Text)
         ' One wheel notch (Delta 120) moves the value by 0.05. It is then rounded to the nearest
         ' 0.05, because \ rounds its operands to whole numbers first; e.g. 0.37+0.05=0.42, times
         ' 20 is 8.4, which gives 8 and then 0.4.
-        Celc0 = Celc0 + (e.Delta / 2400)
-        Celc0 = (Celc0 * 20 \ 1) / 20
+        dTemp = dTemp + (e.Delta / 2400)
+        dTemp = (dTemp * 20 \ 1) / 20
         ' Trim strips the leading space Str adds to non-negative numbers.
-        TextBox14.Text = Trim(Str(Celc0))
+        TextBox14.Text = Trim(Str(dTemp))
         If Val(TextBox14.Text) > 10 Then TextBox14.Text = "10"
         If Val(TextBox14.Text) < -10 Then TextBox14.Text = "-10 "
     End Sub
@@ -305,14 +305,14 @@ Partial Public Class Form1
     Private Sub TextBox14_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox14.TextChanged
         ' No recalculation happens while bStartUpFlg is True.
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox16_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox16.CheckedChanged
         If bStartUpFlg = False Then
             bStartUpFlg = False
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -322,7 +322,7 @@ Partial Public Class Form1
             ' Label5.
             If RadioButton30.Checked = True Then
                 Label5.Text = "周波数変化"
-                ClacAndDisp()
+                CalcAndDisp()
             Else
                 Label5.Text = "減衰定数"
             End If
@@ -333,7 +333,7 @@ Partial Public Class Form1
         If bStartUpFlg = False Then
             If RadioButton31.Checked = True Then
                 Label5.Text = "周波数変化"
-                ClacAndDisp()
+                CalcAndDisp()
             Else
                 Label5.Text = "減衰定数"
             End If
@@ -368,7 +368,7 @@ Partial Public Class Form1
                 GroupBox5.Enabled = False
                 GroupBox6.Enabled = False
             End If
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -391,7 +391,7 @@ Partial Public Class Form1
                 GroupBox5.Enabled = False
                 GroupBox6.Enabled = False
             End If
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -416,13 +416,13 @@ Partial Public Class Form1
 
     Private Sub CheckBox15_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox15.CheckedChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox11_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox11.CheckedChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -450,26 +450,26 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBox15_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox15.MouseWheel
-        Dim Celc0 As Double = Val(TextBox15.Text)
+        Dim dTemp As Double = Val(TextBox15.Text)
         ' One notch moves the value by 0.1 and snaps it to a 0.1 grid, so stepping down from 0.1
         ' gives 0 and the clamp then sets 0.01.
-        Celc0 = Celc0 + (e.Delta / 1200)
-        Celc0 = (Celc0 * 10 \ 1) / 10
-        TextBox15.Text = Trim(Str(Celc0))
+        dTemp = dTemp + (e.Delta / 1200)
+        dTemp = (dTemp * 10 \ 1) / 10
+        TextBox15.Text = Trim(Str(dTemp))
         If Val(TextBox15.Text) < 0.01 Then TextBox15.Text = "0.01"
         If Val(TextBox15.Text) > 20 Then TextBox15.Text = "20"
     End Sub
 
     Private Sub TextBox15_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox15.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub RadioButton35_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton35.CheckedChanged
         If bStartUpFlg = False Then
             If RadioButton32.Checked = True Then
-                ClacAndDisp()
+                CalcAndDisp()
             End If
         End If
     End Sub
@@ -499,7 +499,7 @@ Partial Public Class Form1
     Private Sub TextBox16_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox16.TextChanged
         If bStartUpFlg = False Then
             ' Values below the floor of 1 do not recalculate.
-            If Val(TextBox16.Text) >= 1 Then ClacAndDisp()
+            If Val(TextBox16.Text) >= 1 Then CalcAndDisp()
         End If
     End Sub
 
@@ -527,7 +527,7 @@ Partial Public Class Form1
 
     Private Sub TextBox17_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox17.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -554,7 +554,7 @@ Partial Public Class Form1
 
     Private Sub TextBox19_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox19.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -581,7 +581,7 @@ Partial Public Class Form1
 
     Private Sub TextBox18_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox18.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -608,25 +608,25 @@ Partial Public Class Form1
 
     Private Sub TextBox20_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox20.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox17_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox17.CheckedChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox19_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox19.CheckedChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox18_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox18.CheckedChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 

@@ -256,7 +256,7 @@ Partial Public Class Form1
 
         ' Skipped while bStartUpFlg is set, so resizing during startup does not recalculate.
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -308,7 +308,7 @@ Partial Public Class Form1
 
     Private Sub TextBox8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox8.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 End Class

@@ -228,7 +228,7 @@ Partial Public Class Form1
         ' Clicks are ignored while bStartUpFlg is set, so no recalculation runs during start-up.
         If bStartUpFlg = True Then Exit Sub
 
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox4.CheckedChanged
@@ -238,7 +238,7 @@ Partial Public Class Form1
         ' recalculation.
         If CheckBox4.Checked = True Then TextBox16.Enabled = True Else TextBox16.Enabled = False
 
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
@@ -423,7 +423,7 @@ warning:
         End If
         Cursor = Cursors.Default
         ' The error path recalculates and redisplays before returning.
-        Call ClacAndDisp()
+        Call CalcAndDisp()
         Exit Sub
     End Sub
 

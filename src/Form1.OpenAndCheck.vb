@@ -204,7 +204,7 @@ Parts_Error:
         End If
         Cursor = Cursors.Default
 
-        Call ClacAndDisp()
+        Call CalcAndDisp()
 
     End Sub
 
@@ -219,7 +219,7 @@ Parts_Error:
             Exit Sub
         End If
         If RadioButton13.Checked = True Then
-            Call ClacAndDisp()
+            Call CalcAndDisp()
         End If
     End Sub
 
@@ -228,7 +228,7 @@ Parts_Error:
             Exit Sub
         End If
         If RadioButton12.Checked = True Then
-            Call ClacAndDisp()
+            Call CalcAndDisp()
         End If
     End Sub
 
@@ -237,7 +237,7 @@ Parts_Error:
             Exit Sub
         End If
         If RadioButton14.Checked = True Then
-            Call ClacAndDisp()
+            Call CalcAndDisp()
         End If
     End Sub
 
@@ -279,7 +279,7 @@ Parts_Error:
         Return "No error"
     End Function
 
-    Public Sub ClacAndDisp()
+    Public Sub CalcAndDisp()
 
         ' Graphs are drawn only when CheckData returns exactly "No error".
         If CheckData() = "No error" Then
@@ -287,13 +287,13 @@ Parts_Error:
             If RadioButton38.Checked = True Then
                 '重ねあわせ表示の時
                 If RadioButton39.Checked = True Then
-                    Call SuperInposeFT("SAW")
+                    Call SuperImposeFT("SAW")
                 End If
                 If RadioButton40.Checked = True Then
-                    Call SuperInposeFT("TRIANGLE")
+                    Call SuperImposeFT("TRIANGLE")
                 End If
                 If RadioButton41.Checked = True Then
-                    Call SuperInposeFT("RECTANGLE")
+                    Call SuperImposeFT("RECTANGLE")
                 End If
             Else
                 ' Types 1 and 2 pass the boxes in the same order. Any value outside 0 to 4 draws

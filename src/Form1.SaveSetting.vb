@@ -7,9 +7,9 @@ Partial Public Class Form1
 
     Private Sub CheckBox20_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox20.CheckedChanged
         ' Changes made while bStartUpFlg is set are ignored, so setting up many controls at
-        ' startup does not run ClacAndDisp once per control.
+        ' startup does not run CalcAndDisp once per control.
         If bStartUpFlg Then Exit Sub '起動時は計算せず
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -33,7 +33,7 @@ Partial Public Class Form1
         ' below 0.05 (empty, non-numeric, or a partial entry such as "0.") is replaced by "0.05"
         ' as soon as the key is released.
         If Val(TextBox21.Text) < 0.05 Then
-            ' Every Text assignment raises TextChanged. When a limit applies, ClacAndDisp runs
+            ' Every Text assignment raises TextChanged. When a limit applies, CalcAndDisp runs
             ' once with the out-of-range value from the step and again with the limit.
             TextBox21.Text = "0.05"
         End If
@@ -59,12 +59,12 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub TextBox21_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox21.TextChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     Private Sub CheckBox14_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox14.CheckedChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
     ''' <summary>
     ''' Same stepping and limits as TextBox21, for the 先頭Gauss width (TextBox22).
@@ -100,7 +100,7 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBox22_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox22.TextChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -134,7 +134,7 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBox23_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox23.TextChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -172,7 +172,7 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBox24_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox24.TextChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -226,7 +226,7 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBox25_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox25.TextChanged
         If bStartUpFlg Then Exit Sub
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
     ''' <summary>
@@ -245,7 +245,7 @@ Partial Public Class Form1
             RadioButton26.ForeColor = System.Drawing.Color.Blue
             Label6.Text = "奇数波振幅"
             Label6.ForeColor = System.Drawing.Color.Blue
-            ClacAndDisp()
+            CalcAndDisp()
         Else
             Label5.Text = "減衰定数"
             Label6.Text = "位相2π*"
@@ -817,7 +817,7 @@ Partial Public Class Form1
 
         End If
         Me.Cursor = System.Windows.Forms.Cursors.Default '終わり
-        ' Leaves before the handler. The success path does not call ClacAndDisp.
+        ' Leaves before the handler. The success path does not call CalcAndDisp.
         Exit Sub
 
 ' Any failure while building or writing the file lands here. The handler shows the error, restores
@@ -830,7 +830,7 @@ ErrorHandler:
             MsgBox(sData, MsgBoxStyle.Information, "Error")
         End If
         Me.Cursor = System.Windows.Forms.Cursors.Default '終わり
-        ClacAndDisp()
+        CalcAndDisp()
     End Sub
 
 End Class

@@ -3,7 +3,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Stays True until Form1_Load finishes. This stops the TextChanged and CheckedChanged handlers
-    ''' that fire while the designer sets initial values from calling ClacAndDisp before the form is
+    ''' that fire while the designer sets initial values from calling CalcAndDisp before the form is
     ''' ready.
     ''' </summary>
     Dim bStartUpFlg As Boolean = True
@@ -91,7 +91,7 @@ Partial Public Class Form1
     End Sub '--------------------------------------------------------------------------------------------------------------------------
 
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        If bStartUpFlg = False Then ClacAndDisp()
+        If bStartUpFlg = False Then CalcAndDisp()
     End Sub '--------------------------------------------------------------------------------------------------------------------------
 
     Private Sub TextBox2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyUp
@@ -123,7 +123,7 @@ Partial Public Class Form1
     Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         If bStartUpFlg = False Then
             ' Values below 0.1 do not trigger a recalculation, matching the lower clamp.
-            If Val(TextBox2.Text) >= 0.1 Then ClacAndDisp()
+            If Val(TextBox2.Text) >= 0.1 Then CalcAndDisp()
         End If
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class Form1
 
     Private Sub TextBox3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
@@ -165,27 +165,27 @@ Partial Public Class Form1
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         ' CheckedChanged fires both on the button being cleared and on the one being set. Testing
         ' Checked makes a change within the group recalculate only once.
-        If bStartUpFlg = False Then If RadioButton1.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton1.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton2.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton2.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton3.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton3.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton4.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton4.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton5.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton5.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton6.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton6.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub TextBox4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyUp
@@ -211,7 +211,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBox4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged
-        If bStartUpFlg = False Then ClacAndDisp()
+        If bStartUpFlg = False Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.CheckedChanged
@@ -221,25 +221,25 @@ Partial Public Class Form1
                 ' for this waveform.
                 Me.Label5.Text = "減衰定数"
                 Me.Label6.Text = "位相2π*"
-                ClacAndDisp()
+                CalcAndDisp()
             End If
         End If
     End Sub
 
     Private Sub RadioButton8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton8.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton8.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton8.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton9.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton9.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton9.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton10_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton10.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton10.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton10.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub RadioButton11_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton11.CheckedChanged
-        If bStartUpFlg = False Then If RadioButton11.Checked Then ClacAndDisp()
+        If bStartUpFlg = False Then If RadioButton11.Checked Then CalcAndDisp()
     End Sub
 
     Private Sub TextBox5_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
@@ -268,7 +268,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBox5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox5.TextChanged
-        If bStartUpFlg = False Then ClacAndDisp()
+        If bStartUpFlg = False Then CalcAndDisp()
     End Sub
 
     Private Sub TextBox6_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyUp
@@ -297,23 +297,23 @@ Partial Public Class Form1
 
     Private Sub TextBox6_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox6.TextChanged
         If bStartUpFlg = False Then
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub TextBox7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If bStartUpFlg = False Then
             FormSizePosAdjust(150)
-            ClacAndDisp()
+            CalcAndDisp()
         End If
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
-        If bStartUpFlg = False Then ClacAndDisp()
+        If bStartUpFlg = False Then CalcAndDisp()
     End Sub
 
     Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
-        If bStartUpFlg = False Then ClacAndDisp()
+        If bStartUpFlg = False Then CalcAndDisp()
     End Sub
 
     Sub DrawDataCLEAR(ByRef pic As PictureBox, ByVal cl As Color)
@@ -433,27 +433,27 @@ Partial Public Class Form1
     ''' Adds noise to, or clips, the first N samples of x in place. sType is WHITE, PINK or LIMIT;
     ''' any other value leaves x unchanged.
     ''' </summary>
-    Sub AddNoise(ByVal sType As String, ByVal NoisdB As Double, ByRef x() As Double, ByVal N As Integer)
+    Sub AddNoise(ByVal sType As String, ByVal NoisedB As Double, ByRef x() As Double, ByVal N As Integer)
         ' ノイズの付加
         Dim i, k As Integer
         Dim b(16), c(16) As Double
         Dim white, pink, prevpink As Double
         Dim whiteNoise(N) As Double
-        Dim NoiseLebel As Double
+        Dim NoiseLevel As Double
         If sType = "LIMIT" Then
-            NoiseLebel = NoisdB
+            NoiseLevel = NoisedB
         Else
             ' Converts dB to amplitude as 10^(dB/20), so 0 dB gives 1.0 and -20 dB gives 0.1. For
             ' LIMIT the value is used as a raw clip level, not as dB.
-            NoiseLebel = 10 ^ (NoisdB / 20)
+            NoiseLevel = 10 ^ (NoisedB / 20)
         End If
         Dim M, ma As Double
         If sType = "WHITE" Then
             Randomize()
             For i = 0 To N - 1
-                ' This gives uniform noise within ±NoiseLebel. Randomize reseeds from the timer,
+                ' This gives uniform noise within ±NoiseLevel. Randomize reseeds from the timer,
                 ' so each recalculation draws fresh noise.
-                x(i) = x(i) + NoiseLebel * 2 * (Rnd() - 0.5)
+                x(i) = x(i) + NoiseLevel * 2 * (Rnd() - 0.5)
             Next
         ElseIf sType = "PINK" Then
             For k = 0 To 15
@@ -489,22 +489,22 @@ Partial Public Class Form1
             ' the two values from calcMaxMin is larger in size.
             M = Math.Max(Math.Abs(M), Math.Abs(ma))
             For i = 0 To N - 1
-                ' Dividing by M and multiplying by 2 * NoiseLebel sets the pink peak to exactly 2
-                ' * NoiseLebel. For example, -20 dB gives peaks of ±0.2, twice the ±0.1 bound of
+                ' Dividing by M and multiplying by 2 * NoiseLevel sets the pink peak to exactly 2
+                ' * NoiseLevel. For example, -20 dB gives peaks of ±0.2, twice the ±0.1 bound of
                 ' the white branch.
-                x(i) = x(i) + whiteNoise(i) * 2 * NoiseLebel / M
+                x(i) = x(i) + whiteNoise(i) * 2 * NoiseLevel / M
             Next
 
         ElseIf sType = "LIMIT" Then
             ' A positive level clips samples above it. A zero or negative level clips samples
             ' below it, so a level of 0 keeps only the positive half of the wave.
-            If NoiseLebel > 0 Then
+            If NoiseLevel > 0 Then
                 For i = 0 To N - 1
-                    If x(i) > NoiseLebel Then x(i) = NoiseLebel
+                    If x(i) > NoiseLevel Then x(i) = NoiseLevel
                 Next
             Else
                 For i = 0 To N - 1
-                    If x(i) < NoiseLebel Then x(i) = NoiseLebel
+                    If x(i) < NoiseLevel Then x(i) = NoiseLevel
                 Next
             End If
         End If

@@ -159,44 +159,44 @@ Module Module1
         Next
     End Function
 
-    Function iBinry16StrToInt16(ByVal Binary_Renamed As String) As Short
+    Function iBinary16StrToInt16(ByVal Binary_String As String) As Short
         Dim i16Data As Short
         Dim i As Short
         i16Data = 0
         ' Expects "&B" followed by binary digits and returns -1 on any other character. "&B"
         ' alone, or an empty string, returns 0.
-        For i = 1 To Len(Binary_Renamed)
+        For i = 1 To Len(Binary_String)
             Select Case (i)
                 Case 1
-                    If Mid(Binary_Renamed, i, 1) = "&" Then
+                    If Mid(Binary_String, i, 1) = "&" Then
                         '// OK.
                     Else
-                        iBinry16StrToInt16 = -1
+                        iBinary16StrToInt16 = -1
                         Exit Function
                     End If
                 Case 2
-                    If Mid(Binary_Renamed, i, 1) = "B" Then
+                    If Mid(Binary_String, i, 1) = "B" Then
                         '// OK.
                     Else
-                        iBinry16StrToInt16 = -1
+                        iBinary16StrToInt16 = -1
                         Exit Function
                     End If
                 Case Else
-                    If Mid(Binary_Renamed, i, 1) = "0" Or Mid(Binary_Renamed, i, 1) = "1" Then
+                    If Mid(Binary_String, i, 1) = "0" Or Mid(Binary_String, i, 1) = "1" Then
                         ' A value above 32767 throws an overflow exception on this assignment,
                         ' so a valid result is never negative.
-                        i16Data = i16Data * 2 + Val(Mid(Binary_Renamed, i, 1))
+                        i16Data = i16Data * 2 + Val(Mid(Binary_String, i, 1))
                     Else
-                        iBinry16StrToInt16 = -1
+                        iBinary16StrToInt16 = -1
                         Exit Function
                     End If
             End Select
         Next i
-        iBinry16StrToInt16 = i16Data
+        iBinary16StrToInt16 = i16Data
     End Function
 
 
-    Function iBinry32StrToInt32(ByVal Binary_String As String) As Integer
+    Function iBinary32StrToInt32(ByVal Binary_String As String) As Integer
         Dim iData As Integer
         Dim i As Integer
         iData = 0
@@ -206,31 +206,31 @@ Module Module1
                     If Mid(Binary_String, i, 1) = "&" Then
                         '// OK.
                     Else
-                        iBinry32StrToInt32 = -1
+                        iBinary32StrToInt32 = -1
                         Exit Function
                     End If
                 Case 2
                     If Mid(Binary_String, i, 1) = "B" Then
                         '// OK.
                     Else
-                        iBinry32StrToInt32 = -1
+                        iBinary32StrToInt32 = -1
                         Exit Function
                     End If
                 Case Else
                     If Mid(Binary_String, i, 1) = "0" Or Mid(Binary_String, i, 1) = "1" Then
                         iData = iData * 2 + Val(Mid(Binary_String, i, 1))
                     Else
-                        iBinry32StrToInt32 = -1
+                        iBinary32StrToInt32 = -1
                         Exit Function
                     End If
             End Select
         Next i
-        iBinry32StrToInt32 = iData
+        iBinary32StrToInt32 = iData
     End Function
 
     'Int16型の最大値をNビットの2進数文字列ストリングに変換
     'A5&B10100101という書式．&Bがつく．
-    Function sInt16ToBinar8strings(ByVal HexData As Short) As String
+    Function sInt16ToBinary8strings(ByVal HexData As Short) As String
         Dim j As Short, dkt As String, K As Short
         ' Only 0 to 255 is converted. The result is always "&B" plus eight digits, most
         ' significant first.
@@ -249,7 +249,7 @@ Module Module1
             K = K / 2
         Next j
 
-        sInt16ToBinar8strings = dkt
+        sInt16ToBinary8strings = dkt
     End Function
 
     Function Adjust_Length(ByVal s As String, ByVal n As Integer, ByVal u As String) As String
@@ -339,7 +339,7 @@ Module Module1
     Function SwapHexData(ByVal HexData As Short) As Short
         Dim s8 As String
         Dim btmp As String, K As Short
-        s8 = sInt16ToBinar8strings(HexData)
+        s8 = sInt16ToBinary8strings(HexData)
         s8 = Right(s8, 8)
         btmp = "&B"
         For K = 8 To 1 Step -1
@@ -348,7 +348,7 @@ Module Module1
         ' Reverses the bit order of a 0 to 255 value: 1 becomes 128 and 6 becomes 96. Outside
         ' that range the "Error" text reverses into non-binary characters, so the result is
         ' -1.
-        SwapHexData = iBinry16StrToInt16(btmp) 'from binary16 to short
+        SwapHexData = iBinary16StrToInt16(btmp) 'from binary16 to short
         Return SwapHexData
     End Function
 
@@ -434,10 +434,10 @@ Module Module1
         ' Each pair of hex digits becomes a value from 0 to 255, then "&B" with 8 binary
         ' digits. A string shorter than 8 characters, or one with non-hex digits, makes CShort
         ' throw.
-        IEEE_Byte0 = sInt16ToBinar8strings(CShort("&H" & Mid(s, 1, 2)))
-        IEEE_Byte1 = sInt16ToBinar8strings(CShort("&H" & Mid(s, 3, 2)))
-        IEEE_Byte2 = sInt16ToBinar8strings(CShort("&H" & Mid(s, 5, 2)))
-        IEEE_Byte3 = sInt16ToBinar8strings(CShort("&H" & Mid(s, 7, 2)))
+        IEEE_Byte0 = sInt16ToBinary8strings(CShort("&H" & Mid(s, 1, 2)))
+        IEEE_Byte1 = sInt16ToBinary8strings(CShort("&H" & Mid(s, 3, 2)))
+        IEEE_Byte2 = sInt16ToBinary8strings(CShort("&H" & Mid(s, 5, 2)))
+        IEEE_Byte3 = sInt16ToBinary8strings(CShort("&H" & Mid(s, 7, 2)))
 
         'Mantisa process from 0 byte
         Dim DkR As Double, DkV As Double, dkt As String
@@ -455,7 +455,7 @@ Module Module1
         ' The exponent is the low 7 bits of the first byte plus the top bit of the second
         ' byte. For "3F800000" this gives 127 with no fraction bits set, so the result is 1.
         dkt = "&B" & Mid(IEEE_Byte0, 4) & Mid(IEEE_Byte1, 3, 1)
-        DkV = iBinry16StrToInt16(dkt)
+        DkV = iBinary16StrToInt16(dkt)
         DkR = DkR * (2 ^ (DkV - 127))
 
         dIEEE32HtoDouble = DkR
@@ -481,7 +481,7 @@ Module Module1
         ' fraction gives 2.
         dkt = "&B" & Mid(s, 2, 8)
         Dim l As Double
-        l = iBinry16StrToInt16(dkt)
+        l = iBinary16StrToInt16(dkt)
         dkr = dkr * (2 ^ (l - 127))
 
         dIEEE32ToDouble = dkr
