@@ -380,7 +380,6 @@ Partial Public Class Form1
         End If
 
 
-1500:
 
         FftDataGen = 2 ^ Val(TextBox1.Text)
         iOverSample = 2 ^ Val(TextBox3.Text)
@@ -429,7 +428,6 @@ Partial Public Class Form1
             OrgFrq = NoDrtFrq
         End If
 
-1560:
         '''''''''''''''変更点'''''''''''''''''
 
         ReDim DataOrig(iMaxData),
@@ -905,7 +903,6 @@ Partial Public Class Form1
         End If
 
 
-skip1:
         ' 比較対象(オリジナル)波形の表示
         If CheckBox21.Checked Then
             ' Drawn last, so the grey comparison trace lies on top of the other traces in pic3.

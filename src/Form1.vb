@@ -10,20 +10,19 @@ Partial Public Class Form1
     Dim bOnWriteGraph As Boolean = False
     Dim flagAfterLoad As Boolean = False
     ''' <summary>
-    ''' Each work array has 32769 elements (indices 0 to 32768), so a buffer of up to 32769 samples
+    ''' Each work array has maxdata + 1 elements (indices 0 to 32768), so a buffer of up to 32769 samples
     ''' fits without resizing.
     ''' </summary>
-    Dim XX(32768) As Double     'ＫＬＭ法用の変数
-    Dim XFIR(32768) As Double     'ＫＬＭ法用の変数
-    Dim Xxx(32768) As Double    'ＫＬＭ法用の変数
-    Dim FFT(32768) As Double     'ＫＬＭ法用の変数
-    Dim FFT2(32768) As Double    'ＫＬＭ法用の変数
-    Dim DistF(32768) As Double
-    Dim ResWave(32768) As Double
+    Dim XX(maxdata) As Double     'ＫＬＭ法用の変数
+    Dim XFIR(maxdata) As Double     'ＫＬＭ法用の変数
+    Dim Xxx(maxdata) As Double    'ＫＬＭ法用の変数
+    Dim FFT(maxdata) As Double     'ＫＬＭ法用の変数
+    Dim FFT2(maxdata) As Double    'ＫＬＭ法用の変数
+    Dim DistF(maxdata) As Double
+    Dim ResWave(maxdata) As Double
     Dim WindowGraphArrangeType As Integer = 0
     ''' <summary>
-    ''' This is the upper limit for TextBox2 and TextBox4. The clamps also write the literal "1000",
-    ''' which must change along with Fac.
+    ''' This is the upper limit for TextBox2 and TextBox4, and the value their clamps write.
     ''' </summary>
     Const Fac As Double = 1000
     ' GroupBox4の2列目 (TextBox25) のX位置: 100に、ラベル列7と入力列66の間隔59を足す
@@ -105,7 +104,7 @@ Partial Public Class Form1
             TextBox2.Text = Str(-1 + Val(TextBox2.Text))
         End If
         If Val(TextBox2.Text) < 0.1 Then TextBox2.Text = "0.1"
-        If Val(TextBox2.Text) > Fac Then TextBox2.Text = "1000"
+        If Val(TextBox2.Text) > Fac Then TextBox2.Text = CStr(Fac)
     End Sub    '-------------------------------------------------------------------------------------------------------------------------
 
     Private Sub TextBox2_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox2.MouseWheel
@@ -118,7 +117,7 @@ Partial Public Class Form1
         If dTemp > Fac Then dTemp = Fac
         Me.TextBox2.Text = Trim(Str(dTemp))
         If Val(TextBox2.Text) < 0.1 Then TextBox2.Text = "0.1"
-        If Val(TextBox2.Text) > Fac Then TextBox2.Text = "1000"
+        If Val(TextBox2.Text) > Fac Then TextBox2.Text = CStr(Fac)
     End Sub
     Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         If bStartUpFlg = False Then
@@ -199,7 +198,7 @@ Partial Public Class Form1
             TextBox4.Text = Str(-10 + Val(TextBox4.Text))
         End If
         If Val(TextBox4.Text) < 1 Then TextBox4.Text = "1"
-        If Val(TextBox4.Text) > Fac Then TextBox4.Text = "1000"
+        If Val(TextBox4.Text) > Fac Then TextBox4.Text = CStr(Fac)
     End Sub    '-------------------------------------------------------------------------------------------------------------------------
     Private Sub TextBox4_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox4.MouseWheel
         Dim dTemp As Double = Val(Me.TextBox4.Text)
@@ -207,7 +206,7 @@ Partial Public Class Form1
         dTemp = Fix(dTemp)
         Me.TextBox4.Text = Trim(Str(dTemp))
         If Val(TextBox4.Text) < 1 Then TextBox4.Text = "1"
-        If Val(TextBox4.Text) > Fac Then TextBox4.Text = "1000"
+        If Val(TextBox4.Text) > Fac Then TextBox4.Text = CStr(Fac)
     End Sub
 
     Private Sub TextBox4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged

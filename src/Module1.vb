@@ -1,5 +1,4 @@
 Module Module1
-    Private sb As New System.Text.StringBuilder
 
 #Region "１次遅れフィルター"
 
