@@ -61,7 +61,7 @@ Partial Public Class Form1
         dVal = dVal + e.Delta / 2400
         ' This rounds to the nearest 0.05 step: 3.07 × 20 = 61.4, which rounds to 61 and gives
         ' 3.05.
-        dVal = CLng(dVal * 20) / 1 / 20
+        dVal = CLng(dVal * 20) / 20
         TextBox10.Text = Trim(Str(dVal))
         If Val(TextBox10.Text) > 20 Then TextBox10.Text = "20"
         If Val(TextBox10.Text) < -40 Then TextBox10.Text = "-40"
@@ -308,7 +308,7 @@ Partial Public Class Form1
         ' One notch of 120 moves the value by 0.1. It is then rounded to one decimal and clamped
         ' to 0–100.
         dVal = dVal + e.Delta / 1200
-        dVal = CLng(dVal * 10) / 1 / 10
+        dVal = CLng(dVal * 10) / 10
         If dVal > 100 Then dVal = 100
         If dVal < 0 Then dVal = 0
         TextBox7.Text = Trim(Format(dVal, "0.0"))

@@ -208,11 +208,11 @@ Partial Public Class Form1
 
         ' The notch is added first and the result snapped after. For example, 0.33 + 0.05 = 0.38;
         ' 0.38 * 20 = 7.6; CLng gives 8; 8 / 20 = 0.4. CLng rounds halves to even, so 2.5 becomes
-        ' 2 and 0.125 snaps to 0.1. The "\ 1" leaves the whole number unchanged.
+        ' 2 and 0.125 snaps to 0.1.
         d = d + e.Delta / 2400
 
         '0.05単位
-        d = (CLng(d * 20) \ 1) / 20
+        d = CLng(d * 20) / 20
         ' Trim drops the leading space that Str adds. Str(0.4) gives " .4", which is stored as
         ' ".4", and Val still reads that as 0.4.
         TextBox25.Text = Trim(Str(d))

@@ -112,7 +112,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 1200
         ' Delta / 1200 gives 0.1 per notch, and the result is rounded to one decimal. For example,
         ' 2.34 + 0.1 gives 2.4.
-        dTemp = (CLng(dTemp * 10) \ 1) / 10
+        dTemp = CLng(dTemp * 10) / 10
         If dTemp < 0.01 Then dTemp = 0.01
         If dTemp > Fac Then dTemp = Fac
         Me.TextBox2.Text = Trim(Str(dTemp))
@@ -260,7 +260,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 1200
         ' This gives 0.1 per notch, rounded to one decimal. A result at or below zero is raised to
         ' 0.01 by the clamp below.
-        dTemp = (CLng(dTemp * 10) \ 1) / 10
+        dTemp = CLng(dTemp * 10) / 10
         Me.TextBox5.Text = Trim(Str(dTemp))
         If Val(TextBox5.Text) < 0.01 Then TextBox5.Text = "0.01"
         If Val(TextBox5.Text) > 20 Then TextBox5.Text = "20"
@@ -288,7 +288,7 @@ Partial Public Class Form1
         dTemp += e.Delta / 2400
         ' Delta / 2400 gives 0.05 per notch, rounded to the nearest 0.05. For example, 0.33 + 0.05
         ' = 0.38 becomes 0.4.
-        dTemp = (CLng(dTemp * 20) \ 1) / 20
+        dTemp = CLng(dTemp * 20) / 20
         Me.TextBox6.Text = Trim(Str(dTemp))
         If Val(TextBox6.Text) > 1 Then TextBox6.Text = "1"
         If Val(TextBox6.Text) < -1 Then TextBox6.Text = "-1"
